@@ -56,16 +56,18 @@ Public Class FormTests
 
     ' Starts the program through My.Application on a thread of its own and closes it once shown.
     Private Shared Sub RunProgram(ByVal whileOpen As Action(Of frmMain))
-        Dim program As New Threading.Thread(Sub()
-                                      Dim timer As New Timer With {.Interval = 300, .Enabled = True}
-                                      AddHandler timer.Tick, Sub()
-                                                                 timer.Stop()
-                                                                 Dim form As frmMain = WindowsApplication1.My.Forms.frmMain
-                                                                 whileOpen(Settle(form))
-                                                                 form.Close()
-                                                             End Sub
-                                      WindowsApplication1.My.Application.Run(New String() {})
-                                  End Sub)
+        Dim program As New Threading.Thread(
+            Sub()
+                Dim timer As New Timer With {.Interval = 300, .Enabled = True}
+                AddHandler timer.Tick,
+                    Sub()
+                        timer.Stop()
+                        Dim form As frmMain = WindowsApplication1.My.Forms.frmMain
+                        whileOpen(Settle(form))
+                        form.Close()
+                    End Sub
+                WindowsApplication1.My.Application.Run(New String() {})
+            End Sub)
         program.Start()
         program.Join()
     End Sub
@@ -110,11 +112,12 @@ Public Class FormTests
     Public Sub ColourPickedInDialogBecomesBackgroundAndSetting()
         Using form As frmMain = Shown()
             Dim timer As New Timer With {.Interval = 200, .Enabled = True}
-            AddHandler timer.Tick, Sub()
-                                       timer.Stop()
-                                       form.ColorDialog1.Color = Color.Olive
-                                       Application.OpenForms(Application.OpenForms.Count - 1).DialogResult = DialogResult.OK
-                                   End Sub
+            AddHandler timer.Tick,
+                Sub()
+                    timer.Stop()
+                    form.ColorDialog1.Color = Color.Olive
+                    Application.OpenForms(Application.OpenForms.Count - 1).DialogResult = DialogResult.OK
+                End Sub
             form.cmdBGColor.PerformClick()
             Assert.Equal(Color.Olive.ToArgb(), form.BackColor.ToArgb())
             Assert.Equal(Color.Olive.ToArgb(), WindowsApplication1.My.Settings.myBackColor.ToArgb())

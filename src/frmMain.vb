@@ -99,7 +99,8 @@ Public Class frmMain
 
     Private Sub Tree_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles Tree.AfterSelect
         ' The node text is used as the address, so a bookmark node must hold its URL as its text.
-        Me.BrowseURL(Me.Tree.SelectedNode.Text)
+        ' The root "Bookmarks" node only holds the bookmarks and browses nothing.
+        If e.Node.Parent IsNot Nothing Then Me.BrowseURL(Me.Tree.SelectedNode.Text)
 
     End Sub
 

@@ -41,7 +41,7 @@ Partial Class frmMain
         Me.cmdFacebook = New System.Windows.Forms.Button
         Me.Label3 = New System.Windows.Forms.Label
         Me.Tree = New System.Windows.Forms.TreeView
-        Me.Button1 = New System.Windows.Forms.Button
+        Me.cmdBookmarks = New System.Windows.Forms.Button
         Me.cmdAddBM = New System.Windows.Forms.Button
         Me.cmdBack = New System.Windows.Forms.Button
         Me.cmdReload = New System.Windows.Forms.Button
@@ -183,15 +183,15 @@ Partial Class frmMain
         Me.Tree.TabIndex = 12
         Me.Tree.Visible = False
         '
-        'Button1
+        'cmdBookmarks
         '
-        Me.Button1.Location = New System.Drawing.Point(15, 60)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(19, 131)
-        Me.Button1.TabIndex = 13
-        Me.Button1.Text = "Bookmarks"
-        Me.Button1.UseVisualStyleBackColor = True
-        Me.Button1.Visible = False
+        Me.cmdBookmarks.Location = New System.Drawing.Point(15, 60)
+        Me.cmdBookmarks.Name = "cmdBookmarks"
+        Me.cmdBookmarks.Size = New System.Drawing.Size(19, 131)
+        Me.cmdBookmarks.TabIndex = 13
+        Me.cmdBookmarks.Text = "Bookmarks"
+        Me.cmdBookmarks.UseVisualStyleBackColor = True
+        Me.cmdBookmarks.Visible = False
         '
         'cmdAddBM
         '
@@ -262,7 +262,7 @@ Partial Class frmMain
         Me.Controls.Add(Me.cmdReload)
         Me.Controls.Add(Me.cmdBack)
         Me.Controls.Add(Me.cmdAddBM)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.cmdBookmarks)
         Me.Controls.Add(Me.Tree)
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.cmdFacebook)
@@ -299,7 +299,7 @@ Partial Class frmMain
     Friend WithEvents cmdFacebook As System.Windows.Forms.Button
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Tree As System.Windows.Forms.TreeView
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents cmdBookmarks As System.Windows.Forms.Button
     Friend WithEvents cmdAddBM As System.Windows.Forms.Button
     Friend WithEvents cmdBack As System.Windows.Forms.Button
     Friend WithEvents cmdReload As System.Windows.Forms.Button

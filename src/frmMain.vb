@@ -86,7 +86,7 @@ Public Class frmMain
         BrowseURL("http://www.facebook.com")
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub cmdBookmarks_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBookmarks.Click
 
         If Tree.Visible = False Then
             Tree.Visible = True

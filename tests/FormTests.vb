@@ -140,9 +140,9 @@ Public Class FormTests
     <Fact>
     Public Sub BookmarksButtonTogglesTreeAndAddPutsAddressUnderBookmarks()
         Using form As frmMain = Shown()
-            Fire(form.Button1, "OnClick", EventArgs.Empty)
+            Fire(form.cmdBookmarks, "OnClick", EventArgs.Empty)
             Assert.True(form.Tree.Visible)
-            Fire(form.Button1, "OnClick", EventArgs.Empty)
+            Fire(form.cmdBookmarks, "OnClick", EventArgs.Empty)
             Assert.False(form.Tree.Visible)
             form.txtURL.Text = "www.ebay.com"
             Fire(form.cmdAddBM, "OnClick", EventArgs.Empty)
@@ -154,7 +154,7 @@ Public Class FormTests
     <Fact>
     Public Sub SelectingABookmarkBrowsesItsText()
         Using form As frmMain = Shown()
-            Fire(form.Button1, "OnClick", EventArgs.Empty)
+            Fire(form.cmdBookmarks, "OnClick", EventArgs.Empty)
             form.Tree.SelectedNode = form.Tree.Nodes(0).Nodes(1)
             Assert.Equal("http://www.google.com/", Settle(form).txtURL.Text)
             Assert.Equal("http://www.google.com/", LastRequest())

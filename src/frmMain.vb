@@ -11,20 +11,14 @@ Public Class frmMain
     End Sub
     Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
 
-        Dim Location, Location2, Location3 As New Point
-
-        ' Offsets are from the form's outer height. At a height of 480 the bar and label sit at y
-        ' 425 and the colour button at 420.
-        Location = New Point(Me.Pbar1.Location.X, Me.Height - 55)
-        Location2 = New Point(Me.lblStatus.Location.X, Me.Height - 55)
-        Location3 = New Point(Me.Width - 60, Me.Height - 60)
-
         Me.wb1.Width = Me.Width - 75
         Me.wb1.Height = Me.Height - 125
 
-        Me.Pbar1.Location = Location
-        Me.lblStatus.Location = Location2
-        Me.cmdBGColor.Location = Location3
+        ' Offsets are from the form's outer height. At a height of 480 the bar and label sit at y
+        ' 425 and the colour button at 420.
+        Me.Pbar1.Location = New Point(Me.Pbar1.Location.X, Me.Height - 55)
+        Me.lblStatus.Location = New Point(Me.lblStatus.Location.X, Me.Height - 55)
+        Me.cmdBGColor.Location = New Point(Me.Width - 60, Me.Height - 60)
 
         ' This keeps the tree one pixel taller than the browser, which it overlays when shown.
         Me.Tree.Height = Me.Height - 124

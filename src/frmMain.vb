@@ -69,8 +69,8 @@ Public Class frmMain
     End Sub
     Private Sub txtURL_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtURL.KeyPress
 
-        ' Chr(13) is the Enter key.
-        If e.KeyChar = Chr(13) Then
+        ' The Enter key types a carriage return.
+        If e.KeyChar = ControlChars.Cr Then
             BrowseURL(txtURL.Text)
         End If
 

@@ -177,7 +177,7 @@ Public Class FormTests
             form.txtURL.Text = "www.facebook.com/entered"
             Fire(form.txtURL, "OnKeyPress", New KeyPressEventArgs("a"c))
             Assert.Equal("Done.", form.lblStatus.Text)
-            Fire(form.txtURL, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+            Fire(form.txtURL, "OnKeyPress", New KeyPressEventArgs(ControlChars.Cr))
             Assert.Equal("http://www.facebook.com/entered", Settle(form).txtURL.Text)
             Assert.Equal("http://www.facebook.com/entered", LastRequest())
         End Using
